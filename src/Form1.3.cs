@@ -7,6 +7,7 @@ namespace GDIPlus
 {
 	public partial class Form1 : System.Windows.Forms.Form
 	{
+		private System.ComponentModel.Container components = null;
 		public static void Main()
 		{
 			Application.Run(new Form1());

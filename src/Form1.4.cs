@@ -9,6 +9,7 @@ namespace GDIPlus
 	/// </summary>
 	public partial class Form1 : Form
 	{
+		private System.ComponentModel.Container components = null;
 		/// <summary>
 		/// Main entry point for the application.
 		/// </summary>

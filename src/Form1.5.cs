@@ -9,6 +9,7 @@ namespace GDIPlus
 	/// </summary>
 	public partial class Form1 : System.Windows.Forms.Form
 	{
+		private System.ComponentModel.Container components = null;
 		public static void Main()
 		{
 			System.Windows.Forms.Application.Run(new Form1());
