@@ -4,6 +4,12 @@ namespace GDIPlus
 {
 	public partial class Form1 : System.Windows.Forms.Form
 	{
+		private System.ComponentModel.Container components = null;
+		private System.Drawing.Drawing2D.GraphicsPath path1;
+		private System.Drawing.Region region1;
+		private bool enterFlag;
+		private bool hitFlag;
+
 		public static void Main()
 		{
 			System.Windows.Forms.Application.Run(new Form1());
@@ -83,6 +89,14 @@ namespace GDIPlus
 			// Invalidate alone would wait; Update repaints at once.
 			this.Invalidate();
 			this.Update();
+		}
+
+		protected override void OnPaint(System.Windows.Forms.PaintEventArgs e)
+		{
+			if(hitFlag)
+				e.Graphics.FillPath(System.Drawing.Brushes.Red, path1);
+			else
+				e.Graphics.FillPath(System.Drawing.Brushes.Blue, path1);
 		}
 	}
 }

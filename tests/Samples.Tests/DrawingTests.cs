@@ -1,4 +1,5 @@
 extern alias Transform;
+extern alias HitTest;
 extern alias Paths;
 extern alias Shear;
 extern alias Shapes;
@@ -15,6 +16,13 @@ public class DrawingTests
 	static readonly int Black = Color.FromArgb(0, 0, 0).ToArgb();
 	static readonly int White = Color.FromArgb(255, 255, 255).ToArgb();
 
+	// Calls one of the form's own protected handlers, such as OnPaint or OnMouseMove.
+	static void Raise(Form form, string handler, System.EventArgs e)
+	{
+		typeof(Control).GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Instance)
+			.Invoke(form, new object[] { e });
+	}
+
 	// Paints the form, as Main creates it, onto a white bitmap through its own OnPaint.
 	static Bitmap Paint(Form form)
 	{
@@ -22,10 +30,8 @@ public class DrawingTests
 		using (Graphics g = Graphics.FromImage(bmp))
 		{
 			g.Clear(Color.White);
-			typeof(Control).GetMethod("OnPaint", BindingFlags.NonPublic | BindingFlags.Instance)
-				.Invoke(form, new object[] { new PaintEventArgs(g, form.ClientRectangle) });
+			Raise(form, "OnPaint", new PaintEventArgs(g, form.ClientRectangle));
 		}
-		form.Dispose();
 		return bmp;
 	}
 
@@ -50,6 +56,19 @@ public class DrawingTests
 		Assert.Equal(Red, At(bmp, 0, 275));
 		Assert.Equal(Blue, At(bmp, 132, 275));
 		Assert.Equal(White, At(bmp, 145, 275));
+	}
+
+	[Fact]
+	public void HitTestPaintsTheShapeInTheHitColourWhileThePointerIsOverIt()
+	{
+		using (Form form = new HitTest::GDIPlus.Form1())
+		{
+			form.Show();
+			Raise(form, "OnMouseMove", new MouseEventArgs(MouseButtons.None, 0, 20, 40, 0));
+			Assert.Equal(Red, At(Paint(form), 20, 40));
+			Raise(form, "OnMouseMove", new MouseEventArgs(MouseButtons.None, 0, 5, 5, 0));
+			Assert.Equal(Blue, At(Paint(form), 20, 40));
+		}
 	}
 
 	[Fact]
