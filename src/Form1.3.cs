@@ -102,7 +102,10 @@ namespace GDIPlus
 			objPath.AddCurve(curvePoints);
 				
 			//Draw path to screen
-			g.DrawPath(new Pen(Color.FromArgb(255, 255, 0, 0), 2), objPath);
+			Pen redPen = new Pen(Color.FromArgb(255, 255, 0, 0), 2);
+			g.DrawPath(redPen, objPath);
+			redPen.Dispose();
+			objPath.Dispose();
 
 		}
 	}

@@ -81,6 +81,11 @@ namespace GDIPlus
 			path.AddRectangle(new Rectangle(-25, -25, 50, 50));
 			path.Transform(xfrm);
 			g.DrawPath(redPen, path);
+
+			path.Dispose();
+			xfrm.Dispose();
+			bluePen.Dispose();
+			redPen.Dispose();
 		}
 	}
 }

@@ -112,6 +112,7 @@ namespace GDIPlus
 			Point ptEndLine =new Point(150,520);
 			////始点、制御点(二つ)、終点
 			g.DrawBezier(myPen, ptStartLine, ptsControl[0],ptsControl[1],ptEndLine);
+			myPen.Dispose();
 
 		}
 	}

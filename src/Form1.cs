@@ -114,6 +114,11 @@ namespace GDIPlus {
            path.AddRectangle( new Rectangle( -25, -25, 50, 50 ) );
            path.Transform( matrix );
            g.DrawPath( lightBluePen, path );
+
+           matrix.Dispose();
+           path.Dispose();
+           lightBluePen.Dispose();
+           darkBluePen.Dispose();
         }
 	}
 }

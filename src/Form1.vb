@@ -23,11 +23,17 @@ Partial Public Class Form1
 
         Dim brush As New SolidBrush(Color.Black)
 
-        ' Constructing a FontFamily throws ArgumentException if this font is not installed, so the
-        ' whole paint fails on such machines.
-        Dim fontFamily As New FontFamily("ＭＳ Ｐゴシック")
+        ' Constructing a FontFamily throws ArgumentException if this font is not installed; the
+        ' generic sans-serif family is used in its place.
+        Dim fontFamily As FontFamily
+        Try
+            fontFamily = New FontFamily("ＭＳ Ｐゴシック")
+        Catch ex As ArgumentException
+            fontFamily = New FontFamily(System.Drawing.Text.GenericFontFamilies.SansSerif)
+        End Try
         Dim font As New Font(fontFamily, 12)
         Dim sf As New StringFormat
+        Dim redPen As New Pen(Color.Red)
         Dim Str As String
 
         Str = "皆さん!こんにちは！"
@@ -36,15 +42,15 @@ Partial Public Class Form1
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Near
         g.DrawString(Str, font, brush, New RectangleF(10.0F, 10.0F, 80.0F, 100.0F), sf)
-        g.DrawRectangle(New Pen(Color.Red), 10, 10, 80, 100)
+        g.DrawRectangle(redPen, 10, 10, 80, 100)
         sf.Alignment = StringAlignment.Near
         sf.LineAlignment = StringAlignment.Center
         g.DrawString(Str, font, brush, New RectangleF(10.0F, 120.0F, 80.0F, 100.0F), sf)
-        g.DrawRectangle(New Pen(Color.Red), 10, 120, 80, 100)
+        g.DrawRectangle(redPen, 10, 120, 80, 100)
         sf.Alignment = StringAlignment.Far
         sf.LineAlignment = StringAlignment.Far
         g.DrawString(Str, font, brush, New RectangleF(10.0F, 230.0F, 80.0F, 100.0F), sf)
-        g.DrawRectangle(New Pen(Color.Red), 10, 230, 80, 100)
+        g.DrawRectangle(redPen, 10, 230, 80, 100)
 
         ' The explicit vbCrLf breaks the line. The first string wraps only because of the 80 pixel
         ' width.
@@ -52,7 +58,7 @@ Partial Public Class Form1
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Near
         g.DrawString(Str, font, brush, New RectangleF(120.0F, 10.0F, 80.0F, 100.0F), sf)
-        g.DrawRectangle(New Pen(Color.Red), 120, 10, 80, 100)
+        g.DrawRectangle(redPen, 120, 10, 80, 100)
 
         '複雑な文字列の場合は、TabStopを指定します。
         '[例] "Ａさん\tカレー\nＢさん\tハンバーグ\nＣさん\tステーキ\n"
@@ -83,6 +89,12 @@ Partial Public Class Form1
         ' The StringFormat is reused, so this vertical text keeps the Near alignment and the tab
         ' stops set above.
         g.DrawString("これは縦書きです！", font, brush, 300.0F, 10.0F, sf)
+
+        redPen.Dispose()
+        sf.Dispose()
+        font.Dispose()
+        fontFamily.Dispose()
+        brush.Dispose()
 
     End Sub
 
