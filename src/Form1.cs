@@ -29,23 +29,23 @@ namespace GDIPlus {
            Graphics g = e.Graphics;
 
            // Create a red pen and a blue pen.
-           Pen darkBluePen = new Pen( Color.FromArgb( 255, 255, 0, 0 ), 5 );
-           Pen lightBluePen = new Pen( Color.FromArgb( 255, 0, 0, 255 ), 5 );
+           Pen redPen = new Pen( Color.FromArgb( 255, 255, 0, 0 ), 5 );
+           Pen bluePen = new Pen( Color.FromArgb( 255, 0, 0, 255 ), 5 );
 
            // Draw to the form using methods and properties of the Graphics object. 
-           g.DrawRectangle( darkBluePen, 0, 0, 50, 50 );
+           g.DrawRectangle( redPen, 0, 0, 50, 50 );
            g.ResetTransform();
            g.TranslateTransform( 60, 0 );
-           g.DrawRectangle( lightBluePen, 0, 0, 50, 50 );
+           g.DrawRectangle( bluePen, 0, 0, 50, 50 );
            g.ResetTransform();
            g.TranslateTransform( 120, 0 );
-           g.DrawRectangle( lightBluePen, 0, 0, 50, 50 );
+           g.DrawRectangle( bluePen, 0, 0, 50, 50 );
            g.ResetTransform();
 
            g.TranslateTransform( 25, 95 );
            // The square is drawn centred on the origin so that later turns and resizes pivot on
            // its centre; moving it by (25, 95) puts its edges at x 0 to 50.
-           g.DrawRectangle( darkBluePen, -25, -25, 50, 50 );
+           g.DrawRectangle( redPen, -25, -25, 50, 50 );
            g.ResetTransform();
 
            g.RotateTransform( 22.5F );
@@ -53,16 +53,16 @@ namespace GDIPlus {
            // and the move second, so the square turns on its own centre; the default Prepend order
            // would move it first and then swing it around the form's corner.
            g.TranslateTransform( 85, 95, MatrixOrder.Append );
-           g.DrawRectangle( lightBluePen, -25, -25, 50, 50 );
+           g.DrawRectangle( bluePen, -25, -25, 50, 50 );
            g.ResetTransform();
 
            g.RotateTransform( 45F );
            g.TranslateTransform( 145, 95, MatrixOrder.Append );
-           g.DrawRectangle( lightBluePen, -25, -25, 50, 50 );
+           g.DrawRectangle( bluePen, -25, -25, 50, 50 );
            g.ResetTransform();
 
            g.TranslateTransform( 25, 185 );
-           g.DrawRectangle( darkBluePen, -25, -25, 50, 50 );
+           g.DrawRectangle( redPen, -25, -25, 50, 50 );
            g.ResetTransform();
 
            // The order is resize, then turn, then move. At 1.25 the side grows from 50 to 62.5; at
@@ -70,13 +70,13 @@ namespace GDIPlus {
            g.ScaleTransform( 1.25F, 1.25F );
            g.RotateTransform( 22.5F, MatrixOrder.Append );
            g.TranslateTransform( 85, 185, MatrixOrder.Append );
-           g.DrawRectangle( lightBluePen, -25, -25, 50, 50 );
+           g.DrawRectangle( bluePen, -25, -25, 50, 50 );
            g.ResetTransform();
 
            g.ScaleTransform( 0.4F, 0.4F );
            g.RotateTransform( 45F, MatrixOrder.Append );
            g.TranslateTransform( 145, 185, MatrixOrder.Append );
-           g.DrawRectangle( lightBluePen, -25, -25, 50, 50 );
+           g.DrawRectangle( bluePen, -25, -25, 50, 50 );
 
            GraphicsPath path = new GraphicsPath();
            Matrix matrix = new Matrix();
@@ -90,7 +90,7 @@ namespace GDIPlus {
            // the shape to be drawn only once at its new place.
            path.Transform( matrix );
 
-           g.DrawPath( darkBluePen, path );
+           g.DrawPath( redPen, path );
            // Reset empties the path; otherwise the next rectangle would join this one and the next
            // Transform would move this one again.
            path.Reset();
@@ -103,7 +103,7 @@ namespace GDIPlus {
            path.AddRectangle( new Rectangle( -25, -25, 50, 50 ) );
            path.Transform( matrix );
 
-           g.DrawPath( lightBluePen, path );
+           g.DrawPath( bluePen, path );
            path.Reset();
            matrix.Reset();
 
@@ -113,12 +113,12 @@ namespace GDIPlus {
 
            path.AddRectangle( new Rectangle( -25, -25, 50, 50 ) );
            path.Transform( matrix );
-           g.DrawPath( lightBluePen, path );
+           g.DrawPath( bluePen, path );
 
            matrix.Dispose();
            path.Dispose();
-           lightBluePen.Dispose();
-           darkBluePen.Dispose();
+           bluePen.Dispose();
+           redPen.Dispose();
         }
 	}
 }
