@@ -102,7 +102,7 @@ namespace GDIPlus
 			objPath.AddCurve(curvePoints);
 				
 			//Draw path to screen
-			Pen redPen = new Pen(Color.FromArgb(255, 255, 0, 0), 2);
+			Pen redPen = new Pen(Color.Red, 2);
 			g.DrawPath(redPen, objPath);
 			redPen.Dispose();
 			objPath.Dispose();

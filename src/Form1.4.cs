@@ -48,10 +48,8 @@ namespace GDIPlus
 		{
 			Graphics g = e.Graphics;
 
-			Color blue = Color.FromArgb(255, 0, 0, 255);
-			Color red = Color.FromArgb(255, 255, 0, 0);
-			Pen redPen = new Pen(red, 5);
-			Pen bluePen = new Pen(blue, 5);
+			Pen redPen = new Pen(Color.Red, 5);
+			Pen bluePen = new Pen(Color.Blue, 5);
 
 			System.Drawing.Drawing2D.GraphicsPath path;
 

@@ -46,7 +46,7 @@ namespace GDIPlus
 		protected override void OnPaint(System.Windows.Forms.PaintEventArgs e)
 		{
 			Graphics g = e.Graphics;
-			Pen myPen = new Pen(Color.FromArgb(255,0,0,0),2.0f);
+			Pen myPen = new Pen(Color.Black,2.0f);
 
 			//直線
 			Point[] ptsLines = new Point[]{

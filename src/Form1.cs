@@ -29,8 +29,8 @@ namespace GDIPlus {
            Graphics g = e.Graphics;
 
            // Create a red pen and a blue pen.
-           Pen redPen = new Pen( Color.FromArgb( 255, 255, 0, 0 ), 5 );
-           Pen bluePen = new Pen( Color.FromArgb( 255, 0, 0, 255 ), 5 );
+           Pen redPen = new Pen( Color.Red, 5 );
+           Pen bluePen = new Pen( Color.Blue, 5 );
 
            // Draw to the form using methods and properties of the Graphics object. 
            g.DrawRectangle( redPen, 0, 0, 50, 50 );

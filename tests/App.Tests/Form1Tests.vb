@@ -37,7 +37,7 @@ Public Class Form1Tests
                                  New Point(10, 170), New Point(50, 220),
                                  New Point(10, 280), New Point(90, 280), New Point(50, 330),
                                  New Point(120, 60), New Point(200, 60)}
-            Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), bmp.GetPixel(pt.X, pt.Y).ToArgb())
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(pt.X, pt.Y).ToArgb())
         Next
 
         ' Box 1: text at the top only.

@@ -11,10 +11,10 @@ using Xunit;
 
 public class DrawingTests
 {
-	static readonly int Red = Color.FromArgb(255, 0, 0).ToArgb();
-	static readonly int Blue = Color.FromArgb(0, 0, 255).ToArgb();
-	static readonly int Black = Color.FromArgb(0, 0, 0).ToArgb();
-	static readonly int White = Color.FromArgb(255, 255, 255).ToArgb();
+	static readonly int Red = Color.Red.ToArgb();
+	static readonly int Blue = Color.Blue.ToArgb();
+	static readonly int Black = Color.Black.ToArgb();
+	static readonly int White = Color.White.ToArgb();
 
 	// Calls one of the form's own protected handlers, such as OnPaint or OnMouseMove.
 	static void Raise(Form form, string handler, System.EventArgs e)
