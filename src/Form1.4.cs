@@ -49,7 +49,6 @@ namespace GDIPlus
 			Graphics g = e.Graphics;
 
 			Pen redPen = new Pen(Color.Red, 5);
-			Pen bluePen = new Pen(Color.Blue, 5);
 
 			System.Drawing.Drawing2D.GraphicsPath path;
 
@@ -82,7 +81,6 @@ namespace GDIPlus
 
 			path.Dispose();
 			xfrm.Dispose();
-			bluePen.Dispose();
 			redPen.Dispose();
 		}
 	}
