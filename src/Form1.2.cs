@@ -72,15 +72,8 @@ namespace GDIPlus
 		
 		protected override void OnMouseMove(System.Windows.Forms.MouseEventArgs e) 
 		{
-			System.Drawing.Point Loc;
-
-			Loc = new System.Drawing.Point();
-			Loc.X = e.X;
-			Loc.Y = e.Y;
-         
-         
 			// Is pointer within the region 'path1'?
-			if(region1.IsVisible(Loc))
+			if(region1.IsVisible(e.Location))
 				hitFlag = true;
 			else
 			{
