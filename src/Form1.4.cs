@@ -50,11 +50,8 @@ namespace GDIPlus
 
 			Pen redPen = new Pen(Color.Red, 5);
 
-			System.Drawing.Drawing2D.GraphicsPath path;
-
-			Matrix xfrm;
-			xfrm = new Matrix();
-			path = new System.Drawing.Drawing2D.GraphicsPath();
+			Matrix xfrm = new Matrix();
+			GraphicsPath path = new GraphicsPath();
 
 			g.ResetTransform();
 			xfrm.Reset();
@@ -62,7 +59,7 @@ namespace GDIPlus
 			// The square is centred on the origin so the shear leans it about its own centre, not
 			// a corner.
 			path.AddRectangle(new Rectangle(-25, -25, 50, 50));
-			xfrm.Translate(85, 35, System.Drawing.Drawing2D.MatrixOrder.Append);
+			xfrm.Translate(85, 35, MatrixOrder.Append);
 			path.Transform(xfrm);
 			g.DrawPath(redPen, path);
 			// Clearing the path keeps the first square from being transformed a second time and
@@ -73,8 +70,8 @@ namespace GDIPlus
 			xfrm.Shear(0.5f, 0.0f);
 			// Appending applies the vertical shear after the horizontal one, so the corner (25,25)
 			// goes to (37.5,25) and then to (37.5,43.75).
-			xfrm.Shear(0.0f, 0.5f, System.Drawing.Drawing2D.MatrixOrder.Append);
-			xfrm.Translate(85, 115, System.Drawing.Drawing2D.MatrixOrder.Append);
+			xfrm.Shear(0.0f, 0.5f, MatrixOrder.Append);
+			xfrm.Translate(85, 115, MatrixOrder.Append);
 			path.AddRectangle(new Rectangle(-25, -25, 50, 50));
 			path.Transform(xfrm);
 			g.DrawPath(redPen, path);
