@@ -90,7 +90,7 @@ namespace GDIPlus
 										   };
 			// Same shape as the first curve shifted 20 down; tension 1.3 makes it bend more than
 			// the default 0.5, and 0 would give straight segments.
-			g.DrawCurve(myPen,ptsCurve2,(float)1.3);
+			g.DrawCurve(myPen,ptsCurve2,1.3f);
 
 			//自由曲線(閉じる)
 			Point[] ptsClosedCurve = new Point[]{
